@@ -71,7 +71,7 @@ Module Options
         ''' Default property for the application's own settings under HKCU. Get returns "" when the
         ''' key or the value is missing.
         ''' </summary>
-        Default Property ReadWrite(ByVal valueName As String) As String
+        Default Property Item(ByVal valueName As String) As String
             Get
                 Try
                     ObjRK = Registry.CurrentUser.OpenSubKey(STRegLocation)

@@ -1,6 +1,6 @@
 Public Class frmImportFilesProcess
 
-    Shared objFrmmain As frmMain
+    Public Shared objFrmmain As frmMain
 
     Private Sub frmInit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Only the first load runs invisible; later loads show the window.

@@ -166,6 +166,12 @@ skip:
         Dim FrmIP As New frmImportFilesProcess
         FrmIP.ShowDialog()
     End Sub
+    ''' <summary>
+    ''' Makes the thumbnails of the current list; frmInit calls it while it waits.
+    ''' </summary>
+    Public Sub initMain()
+        ThumbFromListView()
+    End Sub
     Private Sub mnuPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPreview.Click
         Try
             If CurrentRB.Name.ToString <> "" Then
@@ -267,9 +273,10 @@ skip:
                 TimerChangeWP.Enabled = False
                 ProStartStatus(False)
             Case "BIAdd"
-                ' Starts in the wallpaper folder beside the system directory, for example
-                ' C:\Windows\System32 gives C:\Windows\web\wallpaper.
-                OpenFileDialog1.InitialDirectory = System.IO.Directory.GetParent(System.Environment.SystemDirectory).ToString & "\web\wallpaper"
+                ' Starts in the wallpaper folder of the Windows directory, for example
+                ' C:\Windows\web\wallpaper; under Mono, which has no Windows directory, the folder
+                ' does not exist and the dialog opens where it last was.
+                OpenFileDialog1.InitialDirectory = System.Environment.GetFolderPath(Environment.SpecialFolder.Windows) & "\web\wallpaper"
                 OpenFileDialog1.Filter = "图像文件 (*.BMP;*.JPG;*.JPEG;*.GIF;*.PNG)|*.BMP;*.JPG;*.JPEG;*.GIF;*.PNG|所有文件 (*.*)|*.*"
                 OpenFileDialog1.Multiselect = True
                 If OpenFileDialog1.ShowDialog = DialogResult.OK Then
@@ -355,7 +362,7 @@ skip:
                 Dim FrmOP As New frmOptions
                 FrmOP.ShowDialog()
             Case "BIExit"
-                Application.Exit()
+                Me.Close()
         End Select
     End Sub
     ''' <summary>
@@ -509,5 +516,59 @@ skip:
         remainSec -= 1
         DotNetBarManager1.Bars("statusBar1").Items("LIRemain").Text = "剩余：" & remainSec & " 秒"
         Timer1.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' Sets the next wallpaper, in order or from the random order in tempRnd. A file that is marked
+    ''' red or that SetWallpaper fails on is skipped for the next one; when no item of the list can
+    ''' be set, changing stops and the user is told.
+    ''' </summary>
+    Private Sub TimerChangeWP_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
+        Select Case ShowType
+            Case "Centered"
+                s = Wallpaper.Style.Centered
+            Case "Tiled"
+                s = Wallpaper.Style.Tiled
+            Case Else
+                s = Wallpaper.Style.Stretched
+        End Select
+
+        Dim index As Short
+        haveValidFile = False
+        loopCount = 0
+        Do While haveValidFile = False And loopCount < livFiles.Items.Count
+            If Order = "Random" Then
+                ' When every item of this random order was used, a new order is drawn.
+                If rndIndex > tempRnd.Length - 1 Then
+                    tempRnd = NorepeatedRND(0, livFiles.Items.Count - 1, livFiles.Items.Count)
+                    rndIndex = 0
+                End If
+                index = tempRnd(rndIndex)
+                rndIndex += 1
+            Else
+                If currentChangeIndex > livFiles.Items.Count - 1 Then currentChangeIndex = 0
+                index = currentChangeIndex
+            End If
+            objLVI = livFiles.Items(index)
+            If objLVI.ForeColor.ToString <> Color.Red.ToString AndAlso objWallpaper.SetWallpaper(New Uri(objLVI.Text), s) Then
+                haveValidFile = True
+                objWallpaper("ImageIndex") = index
+                objLVI.Selected = True
+                objLVI.EnsureVisible()
+            End If
+            ' Set after the selection, whose handler sets currentChangeIndex to the selected index.
+            currentChangeIndex = index + 1
+            loopCount += 1
+        Loop
+
+        If haveValidFile = False Then
+            TimerChangeWP.Enabled = False
+            ProStartStatus(False)
+            MessageBox.Show("墙纸列表中没有可用的图像文件！", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+        remainSec = Interval * 60
+        Timer1.Enabled = True
+        TimerChangeWP.Enabled = True
     End Sub
 End Class

@@ -40,6 +40,32 @@ Partial Public Class frmOptions
         txtPosY.Text = objWallpaper.WallpaperOriginY
     End Sub
 
+    ''' <summary>
+    ''' Stores every setting, the mirror of frmOptions_Load, and closes. Val makes a position that
+    ''' is not a number 0.
+    ''' </summary>
+    Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Select Case cboType.Text
+            Case "居中"
+                objWallpaper("WallpaperType") = "Centered"
+            Case "平铺"
+                objWallpaper("WallpaperType") = "Tiled"
+            Case "拉伸"
+                objWallpaper("WallpaperType") = "Stretched"
+        End Select
+        Select Case cboOrder.Text
+            Case "顺序更换"
+                objWallpaper("WallpaperChange") = "In-order"
+            Case "随机更换"
+                objWallpaper("WallpaperChange") = "Random"
+        End Select
+        objWallpaper("Interval") = numInterval.Value
+        objWallpaper.AutoRun = chkAutoRun.Checked
+        objWallpaper.WallpaperOriginX = Val(txtPosX.Text)
+        objWallpaper.WallpaperOriginY = Val(txtPosY.Text)
+        Me.Close()
+    End Sub
+
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Me.Close()
     End Sub
