@@ -400,8 +400,13 @@ skip:
         Call TimerChangeWP_Tick(Nothing, Nothing)
     End Sub
     Private Sub mniShowMain_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mniShowMain.Click
-        Me.Show()
         Me.WindowState = FormWindowState.Normal
+        ' Under Mono the window manager restores the window a moment later; shown before that, the
+        ' window still reads as minimized and frmMain_Resize hides it again.
+        Do While Me.WindowState = FormWindowState.Minimized
+            Application.DoEvents()
+        Loop
+        Me.Show()
         Me.NotifyIcon1.Visible = False
     End Sub
     Private Sub mniExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mniExit.Click

@@ -25,12 +25,10 @@ Public Class MainWindowTests
         Dim frm As frmMain = OpenMain(MakeImage(NewFolder(), "a.png", Color.Blue))
         frm.WindowState = FormWindowState.Minimized
         Pump(Function() Not frm.Visible)
-        Assert.True(frm.NotifyIcon1.Visible, "tray")
+        Assert.True(frm.NotifyIcon1.Visible)
 
         frm.mniShowMain.PerformClick()
-        Console.WriteLine("after click visible=" & frm.Visible & " state=" & frm.WindowState.ToString & " tray=" & frm.NotifyIcon1.Visible)
-        Pump(Function() frm.Visible, 3)
-        Assert.True(frm.Visible, "shown")
+        Assert.True(frm.Visible)
         Assert.Equal(FormWindowState.Normal, frm.WindowState)
         Assert.False(frm.NotifyIcon1.Visible)
     End Sub
