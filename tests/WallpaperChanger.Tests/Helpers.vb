@@ -27,19 +27,31 @@ Module Helpers
     End Function
 
     ''' <summary>
-    ''' Saves the list and opens the main window on it as Main does; the windows of earlier tests
-    ''' are put away first (closing one would end the test run, as it ends the program).
+    ''' Saves the list beside the program. The main windows of earlier tests are put away first
+    ''' (closing one would end the test run, as it ends the program).
     ''' </summary>
-    Function OpenMain(ByVal ParamArray lines() As String) As frmMain
+    Sub SaveList(ByVal ParamArray lines() As String)
         For Each old As frmMain In Application.OpenForms.OfType(Of frmMain).ToList()
             old.Dispose()
         Next
         File.WriteAllLines(ListFile, lines)
+    End Sub
+
+    ''' <summary>
+    ''' Saves the list and opens the main window on it, as Main does.
+    ''' </summary>
+    Function OpenMain(ByVal ParamArray lines() As String) As frmMain
+        SaveList(lines)
         Dim frm As New frmMain
         frm.Show()
         Application.DoEvents()
         Return frm
     End Function
+
+    Sub Store(ByVal name As String, ByVal value As String)
+        Dim settings As New Options.Wallpaper
+        settings(name) = value
+    End Sub
 
     Function ListTexts(ByVal frm As frmMain) As String()
         Return frm.livFiles.Items.Cast(Of ListViewItem).Select(Function(item) item.Text).ToArray()
@@ -80,7 +92,14 @@ Module Helpers
         Return Process.Start(New ProcessStartInfo("xdotool", args) With {.UseShellExecute = False})
     End Function
 
-    Sub Pump(ByVal done As Func(Of Boolean), Optional ByVal seconds As Integer = 20)
+    ''' <summary>
+    ''' Clicks the OK button of the message box that is about to open.
+    ''' </summary>
+    Function AnswerMessage() As Process
+        Return Xdo("search --sync --onlyvisible --name ^OK$ mousemove --window %1 10 10 click 1")
+    End Function
+
+    Sub Pump(ByVal done As Func(Of Boolean), Optional ByVal seconds As Integer = 30)
         Dim until As Date = Now.AddSeconds(seconds)
         Do Until done() OrElse Now > until
             Application.DoEvents()
@@ -88,4 +107,21 @@ Module Helpers
         Loop
         Assert.True(done(), "timed out")
     End Sub
+
+    ''' <summary>
+    ''' Starts the program itself, as a user does, in a process of its own.
+    ''' </summary>
+    Function RunProgram(ByVal args As String) As Process
+        Return Process.Start(New ProcessStartInfo("mono", "WallpaperChanger.exe " & args) With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .WorkingDirectory = Application.StartupPath})
+    End Function
+
+    ''' <summary>
+    ''' Waits for the main window of the program started by RunProgram and gives its X window.
+    ''' </summary>
+    Function WaitForMainWindow() As String
+        Dim search As Process = Process.Start(New ProcessStartInfo("xdotool", "search --sync --onlyvisible --name ^WallpaperChanger") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True})
+        Return search.StandardOutput.ReadLine()
+    End Function
 End Module
