@@ -53,6 +53,10 @@ Module Helpers
         settings(name) = value
     End Sub
 
+    Function Stored(ByVal name As String) As String
+        Return New Options.Wallpaper().Item(name)
+    End Function
+
     Function ListTexts(ByVal frm As frmMain) As String()
         Return frm.livFiles.Items.Cast(Of ListViewItem).Select(Function(item) item.Text).ToArray()
     End Function
