@@ -2,8 +2,6 @@
 ' their callers: DockSite holds the bars that DotNetBarManager builds, PanelEx is a panel that
 ' shows its Text, ExpandableSplitter is a plain splitter. Members that only style the real
 ' library's drawing just hold their value.
-Imports System.Drawing
-Imports System.Windows.Forms
 
 Public Class DockSite
     Inherits Control

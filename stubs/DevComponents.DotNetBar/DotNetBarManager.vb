@@ -2,9 +2,6 @@
 ' registry serves, written from this program's calls. It builds the bars of the XML definition
 ' that DefinitionName names (embedded in the parent form's program) into the dock sites as tool
 ' strips, and raises ItemClick with the clicked item as sender.
-Imports System.ComponentModel
-Imports System.Windows.Forms
-Imports System.Xml
 
 Public Class DotNetBarManager
     Inherits Component

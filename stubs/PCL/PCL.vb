@@ -1,6 +1,5 @@
 ' Stand-in for the PCL library that Main.vb and frmMain.vb call and that no registry serves:
 ' the startup checks, the second-copy check and the list delete, written from those callers.
-Imports System.Windows.Forms
 
 ''' <summary>
 ''' The program needs Windows XP (5.1) or later; under Mono the version that Mono reports stands in.

@@ -1,5 +1,3 @@
-Imports Microsoft.Win32
-
 Public Class ChangingTests
     ''' <summary>
     ''' The colour of the bitmap that SetWallpaper saved for the desktop.

@@ -1,5 +1,3 @@
-Imports Microsoft.Win32
-
 Public Class OptionsTests
     Function RunEntry() As String
         Return Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run").GetValue("Wallpaper")
