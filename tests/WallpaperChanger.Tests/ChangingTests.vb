@@ -15,10 +15,6 @@ Public Class ChangingTests
         GetType(Timer).GetMethod("OnTick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.TimerChangeWP, {EventArgs.Empty})
     End Sub
 
-    Function Desktop(ByVal name As String) As String
-        Return Registry.CurrentUser.OpenSubKey("Control Panel\Desktop").GetValue(name)
-    End Function
-
     <Fact>
     Sub StartSetsTheImagesInOrderWithTheStoredTypeAndWrapsUntilStop()
         Dim folder As String = NewFolder()

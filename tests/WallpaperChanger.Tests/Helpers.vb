@@ -3,7 +3,7 @@
 ''' that comes from outside it (xdotool, for the system's dialogs and for the program's own process).
 ''' </summary>
 Module Helpers
-    ReadOnly ListFile As String = Path.Combine(Application.StartupPath, "wallpaperlist.txt")
+    Friend ReadOnly ListFile As String = Path.Combine(Application.StartupPath, "wallpaperlist.txt")
 
     Function NewFolder() As String
         Dim folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
@@ -55,6 +55,13 @@ Module Helpers
 
     Function Stored(ByVal name As String) As String
         Return New Options.Wallpaper().Item(name)
+    End Function
+
+    ''' <summary>
+    ''' A value of the desktop settings that SetWallpaper writes.
+    ''' </summary>
+    Function Desktop(ByVal name As String) As String
+        Return Registry.CurrentUser.OpenSubKey("Control Panel\Desktop").GetValue(name)
     End Function
 
     Function ListTexts(ByVal frm As frmMain) As String()

@@ -97,13 +97,14 @@ Public Class MainWindowTests
         Dim window As String = WaitForMainWindow()
 
         Dim twin As New frmMain
-        twin.DotNetBarManager1.GetItem("BIExit").Enabled = True
+        ' Its bars are built on first use, as the window's Load uses them; laid out, they match the other process's.
+        Call twin.DotNetBarManager1.GetItem("BIExit")
         twin.PerformLayout()
         Dim button As Rectangle = ToolBar(twin, "BIExit").Bounds
         Xdo("mousemove --window " & window & " " & (button.X + 5) & " " & (button.Y + 5) & " click 1").WaitForExit()
 
         Assert.True(program.WaitForExit(20000))
-        Assert.Equal({a, b}, File.ReadAllLines(Path.Combine(Application.StartupPath, "wallpaperlist.txt")))
+        Assert.Equal({a, b}, File.ReadAllLines(ListFile))
     End Sub
 
     <Fact>

@@ -29,8 +29,8 @@ Public Class OptionsTests
 
         Click(frm, "BIStart")
         Assert.Equal(300000, frm.TimerChangeWP.Interval)
-        Assert.Equal("0", Registry.CurrentUser.OpenSubKey("Control Panel\Desktop").GetValue("TileWallpaper"))
-        Assert.Equal("1", Registry.CurrentUser.OpenSubKey("Control Panel\Desktop").GetValue("WallpaperStyle"))
+        Assert.Equal("0", Desktop("TileWallpaper"))
+        Assert.Equal("1", Desktop("WallpaperStyle"))
         frm.mniShowMain.PerformClick()
         Click(frm, "BIStop")
     End Sub
