@@ -251,9 +251,13 @@ skip:
         Dim fs As System.IO.FileStream
         Try
             fs = New System.IO.FileStream(imagePath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
-            img = System.Drawing.Image.FromStream(fs)
-            picLarge.Image = img
+            ' The file is read into memory and closed before decoding, so a file that is no image
+            ' is not left open, and the image (an animated GIF too) keeps the stream it reads from.
+            Dim ms As New System.IO.MemoryStream
+            fs.CopyTo(ms)
             fs.Close()
+            img = System.Drawing.Image.FromStream(ms)
+            picLarge.Image = img
             previewImage = True
         Catch ex As Exception
             previewImage = False
@@ -283,10 +287,11 @@ skip:
                     PanThumbs.Visible = False
                     Cursor = Cursors.WaitCursor
                     Dim MI As Integer
-                    ' New Tags continue from the last item's Tag. If the last Tag is 4, three new
-                    ' files get 5, 6 and 7; an empty list starts at 0.
+                    ' New Tags continue from the highest Tag, so none repeats one in the list (a
+                    ' missing file's -1 included). If it is 4, three new files get 5, 6 and 7; an
+                    ' empty list starts at 0.
                     If livFiles.Items.Count > 0 Then
-                        MI = livFiles.Items.Item(livFiles.Items.Count - 1).Tag
+                        MI = livFiles.Items.Cast(Of ListViewItem).Max(Function(item) CInt(item.Tag))
                     Else
                         MI = -1
                     End If
@@ -317,15 +322,22 @@ skip:
                     Cursor = Cursors.WaitCursor
                     Dim MI As Integer
                     If livFiles.Items.Count > 0 Then
-                        MI = livFiles.Items.Item(livFiles.Items.Count - 1).Tag
+                        MI = livFiles.Items.Cast(Of ListViewItem).Max(Function(item) CInt(item.Tag))
                     Else
                         MI = -1
                     End If
 
                     Dim stFile As String
-                    ' Searches all subfolders. The extension is lowered before matching, so .JPG
-                    ' is accepted. i counts only accepted files, so their Tags stay consecutive.
-                    For Each stFile In IO.Directory.GetFiles(stPath, "*.*", IO.SearchOption.AllDirectories)
+                    ' Searches all subfolders; when one cannot be read, the user is told and nothing
+                    ' is added. The extension is lowered before matching, so .JPG is accepted. i
+                    ' counts only accepted files, so their Tags stay consecutive.
+                    Dim stFiles() As String = {}
+                    Try
+                        stFiles = IO.Directory.GetFiles(stPath, "*.*", IO.SearchOption.AllDirectories)
+                    Catch ex As Exception
+                        MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    End Try
+                    For Each stFile In stFiles
                         Try
                             Select Case System.IO.Path.GetExtension(stFile).ToLower
                                 Case ".bmp", ".jpg", ".jpeg", ".png", ".gif"
@@ -350,7 +362,8 @@ skip:
                 End If
             Case "BIDelete"
                 ' The thumbnail is found by the selected item's Tag, so it must be removed before
-                ' the list item is deleted. A selected item is required.
+                ' the list item is deleted. With nothing selected there is nothing to delete.
+                If livFiles.SelectedItems.Count = 0 Then Exit Select
                 RemoveRadioButton(livFiles.SelectedItems.Item(0).Tag)
                 PCL.ListViewMoveToNext.DeleteMoveToNext(livFiles)
                 ProNullItem()
@@ -449,6 +462,7 @@ skip:
             DotNetBarManager1.GetItem("BIStart").Enabled = False
             DotNetBarManager1.GetItem("BIStop").Enabled = True
             DotNetBarManager1.GetItem("BIAdd").Enabled = False
+            DotNetBarManager1.GetItem("BIAddFolder").Enabled = False
             DotNetBarManager1.GetItem("BIDelete").Enabled = False
             DotNetBarManager1.GetItem("BIDeleteAll").Enabled = False
             DotNetBarManager1.GetItem("BIOptions").Enabled = False
@@ -462,6 +476,7 @@ skip:
             DotNetBarManager1.GetItem("BIStart").Enabled = True
             DotNetBarManager1.GetItem("BIStop").Enabled = False
             DotNetBarManager1.GetItem("BIAdd").Enabled = True
+            DotNetBarManager1.GetItem("BIAddFolder").Enabled = True
             DotNetBarManager1.GetItem("BIDelete").Enabled = True
             DotNetBarManager1.GetItem("BIDeleteAll").Enabled = True
             DotNetBarManager1.GetItem("BIOptions").Enabled = True

@@ -32,6 +32,7 @@ Public Class ChangingTests
         Assert.Equal(120000, frm.TimerChangeWP.Interval)
         Assert.True(frm.TimerChangeWP.Enabled)
         Assert.Equal("运行状态：正在运行...", StatusText(frm, "LIRunStatus"))
+        Assert.False(ToolBar(frm, "BIAddFolder").Enabled)
         Pump(Function() StatusText(frm, "LIRemain") = "剩余：119 秒")
 
         IntervalPasses(frm)

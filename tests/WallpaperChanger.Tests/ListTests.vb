@@ -1,4 +1,8 @@
 Public Class ListTests
+    ' File access as another user than root (this thread only), and file modes.
+    Private Declare Function setfsuid Lib "libc" (ByVal fsuid As Integer) As Integer
+    Private Declare Function chmod Lib "libc" (ByVal path As String, ByVal mode As Integer) As Integer
+
     <Fact>
     Sub AddFilesJoinsThePickedFilesWithTagsThatGoOn()
         Dim folder As String = NewFolder()
@@ -28,7 +32,7 @@ Public Class ListTests
         Dim images() As String = {MakeImage(folder, "a.JPG", Color.Lime), MakeImage(folder, "sub/b.png", Color.Blue),
             MakeImage(folder, "sub/deeper/c.Jpeg", Color.Yellow), MakeImage(folder, "d.GIF", Color.Gray), MakeImage(folder, "e.bmp", Color.Pink)}
         File.WriteAllText(Path.Combine(folder, "sub/notes.txt"), "not an image")
-        Dim frm As frmMain = OpenMain(first)
+        Dim frm As frmMain = OpenMain(first, Path.Combine(folder, "missing.png"))
         frm.FolderBrowserDialog1.SelectedPath = folder
 
         Dim user As Process = Xdo("search --sync --onlyvisible --name ^OK$ mousemove --window %1 10 10 click 1")
@@ -36,9 +40,34 @@ Public Class ListTests
         user.WaitForExit()
 
         Assert.Equal(first, frm.livFiles.Items(0).Text)
-        Assert.Equal(images.OrderBy(Function(f) f), ListTexts(frm).Skip(1).OrderBy(Function(f) f))
-        Assert.Equal({0, 1, 2, 3, 4, 5}, frm.livFiles.Items.Cast(Of ListViewItem).Select(Function(item) CInt(item.Tag)))
+        Assert.Equal(images.OrderBy(Function(f) f), ListTexts(frm).Skip(2).OrderBy(Function(f) f))
+        Assert.Equal({0, -1, 1, 2, 3, 4, 5}, frm.livFiles.Items.Cast(Of ListViewItem).Select(Function(item) CInt(item.Tag)))
         Assert.Equal(6, frm.PanThumbs.Controls.Count)
+    End Sub
+
+    <Fact>
+    Sub AddFolderWithASubfolderTheUserCannotReadTellsThatAndKeepsTheWindowWorking()
+        Dim folder As String = NewFolder()
+        MakeImage(folder, "a.png", Color.Red)
+        Directory.CreateDirectory(Path.Combine(folder, "locked"))
+        chmod(Path.GetTempPath(), &O755)
+        chmod(Path.Combine(folder, "locked"), 0)
+        Dim frm As frmMain = OpenMain()
+        frm.FolderBrowserDialog1.SelectedPath = folder
+
+        Dim user As Process = Xdo("search --sync --onlyvisible --name ^OK$ mousemove --window %1 10 10 click 1 sleep 1 search --sync --onlyvisible --name ^OK$ mousemove --window %1 10 10 click 1")
+        setfsuid(65534)
+        Try
+            Click(frm, "BIAddFolder")
+        Finally
+            setfsuid(0)
+            If Not user.WaitForExit(10000) Then user.Kill()
+        End Try
+
+        Assert.Equal(0, user.ExitCode)
+        Assert.Empty(ListTexts(frm))
+        Assert.True(frm.PanThumbs.Visible)
+        Assert.Equal(Cursors.Default, frm.Cursor)
     End Sub
 
     <Fact>
@@ -46,8 +75,11 @@ Public Class ListTests
         Dim folder As String = NewFolder()
         Dim a As String = MakeImage(folder, "a.png", Color.Red), b As String = MakeImage(folder, "b.png", Color.Lime), c As String = MakeImage(folder, "c.png", Color.Blue)
         Dim frm As frmMain = OpenMain(a, b, c)
-        frm.livFiles.Items(1).Selected = True
+        frm.livFiles.SelectedItems.Clear()
+        Click(frm, "BIDelete")
+        Assert.Equal({a, b, c}, ListTexts(frm))
 
+        frm.livFiles.Items(1).Selected = True
         Click(frm, "BIDelete")
         Assert.Equal({a, c}, ListTexts(frm))
         Assert.True(frm.livFiles.Items(1).Selected)
