@@ -43,6 +43,8 @@ Module Module1
                 .Tag = index
                 .Appearance = Appearance.Button
             End With
+            ' The button keeps its own small copy; the full-size image is released.
+            Img.Dispose()
 
             ToolTipName.SetToolTip(RB, FileName)
             PanelName.Controls.Add(RB)

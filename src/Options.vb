@@ -40,6 +40,9 @@ Module Options
                     "wallpaper.bmp")
                 Dim ObjRK As RegistryKey
                 Image.Save(Path, System.Drawing.Imaging.ImageFormat.Bmp)
+                Image.Dispose()
+                Stream.Close()
+                WebClient.Dispose()
 
                 ObjRK = Registry.CurrentUser.OpenSubKey("Control Panel\Desktop", True)
 
@@ -56,6 +59,7 @@ Module Options
                     ObjRK.SetValue("WallpaperStyle", 1.ToString)
                     ObjRK.SetValue("TileWallpaper", 1.ToString)
                 End If
+                ObjRK.Close()
                 ' The flags save the change to the user profile and broadcast it so open windows
                 ' repaint.
                 SystemParametersInfo(SPI_SETDESKWALLPAPER, 0, Path, SPIF_SENDWININICHANGE Or SPIF_UPDATEINIFILE)
@@ -75,7 +79,9 @@ Module Options
             Get
                 Try
                     ObjRK = Registry.CurrentUser.OpenSubKey(STRegLocation)
-                    Return ObjRK.GetValue(valueName, "")
+                    Item = ObjRK.GetValue(valueName, "")
+                    ObjRK.Close()
+                    Return Item
                 Catch
 
                 End Try
@@ -94,6 +100,7 @@ Module Options
                     ObjRK = Registry.CurrentUser.OpenSubKey(STRegLocation, True)
                 End If
                 ObjRK.SetValue(valueName, value)
+                ObjRK.Close()
             End Set
         End Property
         ''' <summary>
@@ -104,7 +111,9 @@ Module Options
             Get
                 Try
                     ObjRK = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
-                    If ObjRK.GetValue("Wallpaper", "") <> "" Then
+                    Dim run As String = ObjRK.GetValue("Wallpaper", "")
+                    ObjRK.Close()
+                    If run <> "" Then
                         Return True
                     Else
                         Return False
@@ -124,6 +133,7 @@ Module Options
                         ' False means no exception is thrown when the entry is already absent.
                         ObjRK.DeleteValue("Wallpaper", False)
                     End If
+                    ObjRK.Close()
                 Catch ex As Exception
 
                 End Try
@@ -137,7 +147,8 @@ Module Options
             Get
                 Try
                     ObjRK = Registry.CurrentUser.OpenSubKey("Control Panel\Desktop")
-                    Return CShort(ObjRK.GetValue("WallpaperOriginX", 0))
+                    WallpaperOriginX = CShort(ObjRK.GetValue("WallpaperOriginX", 0))
+                    ObjRK.Close()
                 Catch ex As Exception
 
                 End Try
@@ -146,6 +157,7 @@ Module Options
                 Try
                     ObjRK = Registry.CurrentUser.OpenSubKey("Control Panel\Desktop", True)
                     ObjRK.SetValue("WallpaperOriginX", value)
+                    ObjRK.Close()
                 Catch ex As Exception
 
                 End Try
@@ -155,7 +167,8 @@ Module Options
             Get
                 Try
                     ObjRK = Registry.CurrentUser.OpenSubKey("Control Panel\Desktop")
-                    Return CShort(ObjRK.GetValue("WallpaperOriginY", 0))
+                    WallpaperOriginY = CShort(ObjRK.GetValue("WallpaperOriginY", 0))
+                    ObjRK.Close()
                 Catch ex As Exception
 
                 End Try
@@ -164,6 +177,7 @@ Module Options
                 Try
                     ObjRK = Registry.CurrentUser.OpenSubKey("Control Panel\Desktop", True)
                     ObjRK.SetValue("WallpaperOriginY", value)
+                    ObjRK.Close()
                 Catch ex As Exception
 
                 End Try
