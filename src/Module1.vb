@@ -64,12 +64,10 @@ Module Module1
         ''' </summary>
         Private Function CalculateThumbnailSize(ByRef Img As Image, ByVal MaxWidth As Integer, ByVal MaxHeight As Integer) As Image
             Try
-                Dim Extra As IntPtr
                 If Img Is Nothing Then Return Nothing
                 Dim Ratio As Single
                 Dim Height As Integer
                 Dim Width As Integer
-                Dim ThumbnailImgAbort As Image.GetThumbnailImageAbort
                 If (Img.Width / MaxWidth) > (Img.Height / MaxHeight) Then
                     Ratio = Img.Width / Img.Height
                     Width = CInt(Img.Width / (Img.Width / MaxWidth))
@@ -80,7 +78,7 @@ Module Module1
                     Width = CInt(Height / Ratio)
                 End If
 
-                Return Img.GetThumbnailImage(Width, Height, ThumbnailImgAbort, Extra)
+                Return Img.GetThumbnailImage(Width, Height, Nothing, IntPtr.Zero)
             Catch ex As Exception
 
             End Try
@@ -133,19 +131,19 @@ Module Module1
 
             For i = 1 To RBCount - 1
 
-                If PanelName.Width < RBControl((i - 1)).Left + _
-                        RBControl((i - 1)).Width + _
-                        RBControl((i)).Width + _
+                If PanelName.Width < RBControl(i - 1).Left + _
+                        RBControl(i - 1).Width + _
+                        RBControl(i).Width + _
                         ThumbnailPadding Then
 
-                    RBControl((i)).Left = ThumbnailPadding
-                    RBControl((i)).Top = RBControl((i - 1)).Top + _
-                        ThumbnailPadding + RBControl((i - 1)).Height
+                    RBControl(i).Left = ThumbnailPadding
+                    RBControl(i).Top = RBControl(i - 1).Top + _
+                        ThumbnailPadding + RBControl(i - 1).Height
 
                 Else
-                    RBControl((i)).Top = RBControl(i - 1).Top
-                    RBControl((i)).Left = RBControl((i - 1)).Left + _
-                        RBControl((i - 1)).Width + ThumbnailPadding
+                    RBControl(i).Top = RBControl(i - 1).Top
+                    RBControl(i).Left = RBControl(i - 1).Left + _
+                        RBControl(i - 1).Width + ThumbnailPadding
                 End If
 
             Next

@@ -50,14 +50,14 @@ Module Options
                 ' Windows reread them. They are stored as strings: Stretched 2/0, Centered 1/0,
                 ' Tiled 1/1 for WallpaperStyle/TileWallpaper.
                 If style = Options.Wallpaper.Style.Stretched Then
-                    ObjRK.SetValue("WallpaperStyle", 2.ToString)
-                    ObjRK.SetValue("TileWallpaper", 0.ToString)
+                    ObjRK.SetValue("WallpaperStyle", "2")
+                    ObjRK.SetValue("TileWallpaper", "0")
                 ElseIf style = Options.Wallpaper.Style.Centered Then
-                    ObjRK.SetValue("WallpaperStyle", 1.ToString)
-                    ObjRK.SetValue("TileWallpaper", 0.ToString)
+                    ObjRK.SetValue("WallpaperStyle", "1")
+                    ObjRK.SetValue("TileWallpaper", "0")
                 ElseIf style = Options.Wallpaper.Style.Tiled Then
-                    ObjRK.SetValue("WallpaperStyle", 1.ToString)
-                    ObjRK.SetValue("TileWallpaper", 1.ToString)
+                    ObjRK.SetValue("WallpaperStyle", "1")
+                    ObjRK.SetValue("TileWallpaper", "1")
                 End If
                 ObjRK.Close()
                 ' The flags save the change to the user profile and broadcast it so open windows

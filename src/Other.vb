@@ -28,7 +28,6 @@ Module Other
         Dim RNDReturn(count - 1) As Short
         Dim RNDReturnTempTorepeat(maxValue) As Short
         Dim RNDNewValue As Short
-        Dim RndRepeat As Boolean
         For CurrentIndex = 0 To maxValue
             RNDReturnTempTorepeat(CurrentIndex) = 0
         Next

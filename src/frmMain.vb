@@ -185,7 +185,6 @@ skip:
 
     Private Sub mnuDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDelete.Click
         Try
-            Dim Tag As String = CurrentRB.Tag
             CurrentRB.Dispose()
             PCL.ListViewMoveToNext.DeleteMoveToNext(livFiles)
             ProNullItem()
@@ -217,7 +216,7 @@ skip:
                     CType(ctl, System.Windows.Forms.RadioButton).Checked = True
                     ' Focus moves to the radio button so it shows as checked, then returns to the
                     ' list so the keyboard stays on the list.
-                    CType(ctl, System.Windows.Forms.RadioButton).Focus()
+                    ctl.Focus()
                     Application.DoEvents()
                     livFiles.Focus()
                 End If
@@ -313,7 +312,7 @@ skip:
                     PanThumbs.Visible = True
                     Cursor = Cursors.Default
                 End If
-            Case Is = "BIAddFolder"
+            Case "BIAddFolder"
                 Dim stPath As String
                 If FolderBrowserDialog1.ShowDialog = DialogResult.OK Then
                     stPath = FolderBrowserDialog1.SelectedPath
