@@ -2,7 +2,7 @@ Public Class frmImportFilesProcess
 
     Public Shared objFrmmain As frmMain
 
-    Private Sub frmInit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmImportFilesProcess_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Only the first load runs invisible; later loads show the window.
         If Not blnShowImport Then Opacity = 0
         blnShowImport = True

@@ -3,7 +3,7 @@ Imports WallpaperChanger.Options
 Public Class frmMain
 #Region "Variable"
     Dim objWallpaper As New Wallpaper
-    Dim s As Wallpaper.Style
+    Dim wallpaperStyle As Wallpaper.Style
     Private ShowType, Order As String
     Private Interval, OriginX, OriginY, currentChangeIndex As Short
 
@@ -545,11 +545,11 @@ skip:
     Private Sub TimerChangeWP_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
         Select Case ShowType
             Case "Centered"
-                s = Wallpaper.Style.Centered
+                wallpaperStyle = Wallpaper.Style.Centered
             Case "Tiled"
-                s = Wallpaper.Style.Tiled
+                wallpaperStyle = Wallpaper.Style.Tiled
             Case Else
-                s = Wallpaper.Style.Stretched
+                wallpaperStyle = Wallpaper.Style.Stretched
         End Select
 
         Dim index As Short
@@ -569,7 +569,7 @@ skip:
                 index = currentChangeIndex
             End If
             objLVI = livFiles.Items(index)
-            If objLVI.ForeColor.ToString <> Color.Red.ToString AndAlso objWallpaper.SetWallpaper(New Uri(objLVI.Text), s) Then
+            If objLVI.ForeColor.ToString <> Color.Red.ToString AndAlso objWallpaper.SetWallpaper(New Uri(objLVI.Text), wallpaperStyle) Then
                 haveValidFile = True
                 objWallpaper("ImageIndex") = index
                 objLVI.Selected = True
